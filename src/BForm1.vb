@@ -14,7 +14,7 @@ Public Class BForm1
         ' here and is left to the timeout.
         If strDataS.Length = 2 Then
             ' DataReceived runs off the UI thread, so the result is handed to the form thread.
-            Me.BeginInvoke(New EventHandler(AddressOf Me.ONMLoadB1), SerialPort1.BytesToRead)
+            Me.BeginInvoke(New EventHandler(AddressOf Me.ONMLoadB1), SerialPort1.BytesToRead, EventArgs.Empty)
         End If
     End Sub
 

@@ -31,7 +31,7 @@ Public Class MainForm
         If strDataS.Length = 28 Then
             ' DataReceived runs on a worker thread, so parsing and UI updates are marshalled to
             ' the form with BeginInvoke.
-            Me.BeginInvoke(New EventHandler(AddressOf ONMLoadB), ComSP1.BytesToRead)
+            Me.BeginInvoke(New EventHandler(AddressOf ONMLoadB), ComSP1.BytesToRead, EventArgs.Empty)
         End If
 break1:
     End Sub
@@ -243,7 +243,7 @@ break1:
         ' ONMLoadB1 runs only when the accumulated hex text is exactly COM_Longs bytes long, so
         ' COM_Longs must be set before the request is written.
         If strDataS.Length = COM_Longs * 2 Then
-            Me.BeginInvoke(New EventHandler(AddressOf ONMLoadB1), SerialPort2.BytesToRead)
+            Me.BeginInvoke(New EventHandler(AddressOf ONMLoadB1), SerialPort2.BytesToRead, EventArgs.Empty)
         End If
     End Sub
 
@@ -554,6 +554,8 @@ break1:
         U_LText.Location = New Point(430, SP1.Height / 2 - 10 - 11)
         U_LText.Name = "TxT1"
         U_LText.Text = Str2
+        ' Mono's RichTextBox drops colours given before its handle exists, so it is made first.
+        U_LText.CreateControl()
         For I4 = 0S To U_LText.TextLength - 1S
             ' Colour codes are one character per text character. A missing or unknown code gives
             ' white.
@@ -735,10 +737,10 @@ break1:
         ' must stay within 21 characters.
         Dim colo(20) As Color
         Dim TxT2 As RichTextBox
-        TxT2 = New RichTextBox()
-        ' The colours are read from a copy, so moving its selection does not disturb the caret in
-        ' the box being typed in.
-        TxT2.Rtf = BoxT.Rtf
+        ' The colours are read from the box itself (Mono's Rtf drops them, so a copy made through
+        ' Rtf has none), and its caret is put back afterwards.
+        TxT2 = BoxT
+        Dim Caret As Integer = BoxT.SelectionStart
         For ii = 1S To UUb.Length
             If ii <= TxT2.TextLength Then
                 TxT2.SelectionStart = ii - 1S
@@ -748,6 +750,8 @@ break1:
                 colo(ii - 1) = Color.White
             End If
         Next
+        BoxT.SelectionStart = Caret
+        BoxT.SelectionLength = 0
         Pli1.Image = YL_LED_NEW(UUb, colo)
     End Sub
     Private Sub X1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles X1.Click, X3.Click, X4.Click, X2.Click, X5.Click, X6.Click, X7.Click, X8.Click
@@ -925,7 +929,7 @@ break1:
         ' The payload always ends with FF, even when no rows were added.
         Send_Data = Send_Data & "FF"
     End Function
-    Private Sub SendLEDTool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Top13.Click
+    Private Sub SendLEDTool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Top13.Click, ToolT2.Click
         On Error GoTo break1
         Dim Com1 As String = ""
         Dim Tmmp1 As String = ""
@@ -962,7 +966,7 @@ break1:
         End If
     End Sub
 
-    Private Sub JiaoShiLED2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Top12.Click
+    Private Sub JiaoShiLED2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Top12.Click, ToolT1.Click
         On Error GoTo break1
 
         Dim i2 As String = ""
@@ -996,7 +1000,6 @@ break1:
         If SerialPort2.IsOpen Then SerialPort2.Close()
         Me.Enabled = True
     End Sub
-    Declare Function GetSystemDefaultLCID Lib "kernel32" () As Long
     Function GetOsType() As String
         ' The system LCID in hex picks the language file name. 804 maps to Simplified Chinese, 404
         ' and C04 to Traditional Chinese, and everything else to English.

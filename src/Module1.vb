@@ -1,19 +1,4 @@
 Module Module1
-    Private Declare Function GetPrivateProfileString Lib "kernel32" _
-      Alias "GetPrivateProfileStringA" _
-     (ByVal lpApplicationName As String, _
-      ByVal lpKeyName As String, _
-      ByVal lpDefault As String, _
-      ByVal lpReturnedString As String, _
-      ByVal nSize As Integer, _
-      ByVal lpFileName As String) As Integer
-    Private Declare Function WritePrivateProfileString Lib "kernel32" _
-        Alias "WritePrivateProfileStringA" _
-        (ByVal lpApplicationName As String, _
-         ByVal lpKeyName As String, _
-         ByVal lpString As String, _
-         ByVal lpFileName As String) As Integer
-
     Public LED_RGB_R_Type As String = "R"
 
     ''' <summary>
@@ -320,8 +305,9 @@ FindEnd:
                 If BTY.R > 40 Or BTY.G > 40 Or BTY.B > 40 Then '大于40的画成点
                     kk.DashStyle = Drawing2D.DashStyle.Dot
                     kk.Width = 1
-                    ' A one-pixel dotted line to the diagonal neighbour marks the pixel.
-                    cod.DrawLine(kk, oY, oX, oY + 1, oX + 1) '画线模拟画点
+                    ' A one-pixel dotted line to the right-hand neighbour marks the pixel; its dot
+                    ' lights this pixel alone.
+                    cod.DrawLine(kk, oY, oX, oY + 1, oX) '画线模拟画点
                 End If
             Next
         Next
