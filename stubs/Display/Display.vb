@@ -19,6 +19,7 @@ Module Display
         If args.Length > 2 Then ColourType = CInt(args(2))
         If args.Length > 3 Then Mode = CInt(args(3))
         BlankData()
+        Console.Error.WriteLine("display ready: " & Groups & " groups x " & Digits & " digits, colour type " & ColourType & ", mode " & Mode)
         Dim input As Stream = Console.OpenStandardInput()
         Dim output As Stream = Console.OpenStandardOutput()
         Dim frame As List(Of Byte) = Nothing

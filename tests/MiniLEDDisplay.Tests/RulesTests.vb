@@ -31,3 +31,38 @@ Public Class RulesTests
         Assert.Equal("1000", DEXTOBIN("x"))
     End Sub
 End Class
+
+' How rows become the bytes of a send (Send_Data) and how read-back bytes become rows (Eit_Data).
+Public Class RowDataTests
+    <Theory>
+    <InlineData("R", 0, "31B23334" & "35202020" & "A0383838", "12.34|5   | .888", "31B23334" & "35202020" & "A0383838")>
+    <InlineData("R", 1, "31B23334B8" & "35202020B8" & "A0383838B8", "12.34|5   | .888", "31B23334B8" & "35202020B8" & "A0383838B8")>
+    <InlineData("RGB", 0, "22256668" & "F4F4F4F4" & "0E5F2325", "12.34|    |78.12", "22256668" & "F4F4F4F4" & "EE512224")>
+    <InlineData("RGB", 1, "22256668F1" & "F4F4F4F4F1" & "0E5F2325F1", "12.34|    |78.12", "22256668F1" & "F4F4F4F4F1" & "EE512224F1")>
+    Public Sub EitDataFillsTheRowsAndSendDataEncodesThem(ByVal type As String, ByVal mode As Short, ByVal data As String, ByVal texts As String, ByVal sent As String)
+        UI.Run(Sub()
+                   Dim f As MainForm = Main()
+                   LED_RGB_R_Type = type
+                   LED_8_Mode_New = mode
+                   f.Eit_Data(data)
+                   Assert.Equal(texts, Box(f, 1).Text & "|" & Box(f, 2).Text & "|" & Box(f, 3).Text)
+                   If type = "RGB" Then
+                       Assert.Equal({Color.Red, Color.Red, Color.Red, Color.Yellow}, {ColourAt(Box(f, 1), 0), ColourAt(Box(f, 1), 1), ColourAt(Box(f, 1), 2), ColourAt(Box(f, 1), 3)})
+                       Assert.Equal({Color.White, Color.Lime, Color.Lime, Color.Red}, {ColourAt(Box(f, 3), 0), ColourAt(Box(f, 3), 1), ColourAt(Box(f, 3), 2), ColourAt(Box(f, 3), 3)})
+                   End If
+                   Assert.Equal(sent & "FF", f.Send_Data())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SendDataSendsAnEmptyRowAsBlanksAndLeavesOutRowsPastTheGroups()
+        UI.Run(Sub()
+                   Dim f As MainForm = Main()
+                   Box(f, 1).Text = ""
+                   LED_8_Groups = 2
+                   Assert.Equal("2020202020202020" & "38383838" & "FF", f.Send_Data())
+                   LED_RGB_R_Type = "RGB"
+                   Assert.Equal("F4F4F4F4F4F4F4F4" & "F0F0F0F0" & "FF", f.Send_Data())
+               End Sub)
+    End Sub
+End Class
