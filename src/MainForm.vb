@@ -228,6 +228,8 @@ break1:
                 Next
                 SNN.SelectionStart = SNN.TextLength
                 SNN.SelectionLength = 0
+                ' Mono raises no TextChanged for a colour change, so the preview is redrawn here.
+                TxT1_TextChanged(SNN, EventArgs.Empty)
             End If
         Next
     End Function
@@ -738,9 +740,10 @@ break1:
         Dim colo(20) As Color
         Dim TxT2 As RichTextBox
         ' The colours are read from the box itself (Mono's Rtf drops them, so a copy made through
-        ' Rtf has none), and its caret is put back afterwards.
+        ' Rtf has none), and its selection is put back afterwards.
         TxT2 = BoxT
         Dim Caret As Integer = BoxT.SelectionStart
+        Dim Selected As Integer = BoxT.SelectionLength
         For ii = 1S To UUb.Length
             If ii <= TxT2.TextLength Then
                 TxT2.SelectionStart = ii - 1S
@@ -751,7 +754,7 @@ break1:
             End If
         Next
         BoxT.SelectionStart = Caret
-        BoxT.SelectionLength = 0
+        BoxT.SelectionLength = Selected
         Pli1.Image = YL_LED_NEW(UUb, colo)
     End Sub
     Private Sub X1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles X1.Click, X3.Click, X4.Click, X2.Click, X5.Click, X6.Click, X7.Click, X8.Click
@@ -1176,6 +1179,8 @@ break1:
             RTF_name.SelectionColor = CL1
             RTF_name.SelectionStart = RTF_name.TextLength
         End If
+        ' Mono raises no TextChanged for a colour change, so the preview is redrawn here.
+        TxT1_TextChanged(RTF_name, EventArgs.Empty)
 
     End Sub
 End Class

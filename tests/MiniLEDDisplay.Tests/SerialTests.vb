@@ -54,6 +54,9 @@ Public Class SerialTests
                        Click(f, f.ToolT1)
                        Assert.Equal("Read back successfully", f.TextBox1.Text)
                        Assert.Equal("12.34", Box(f, 1).Text)
+                       ' The preview follows: the "1" red, the "3" after the dot (segment a) yellow.
+                       Assert.Equal({255, 0, 0}, Pixel(f, 1, 16, 10))
+                       Assert.Equal({255, 255, 0}, Pixel(f, 1, 58, 3))
                        Assert.Equal({Color.Red, Color.Red, Color.Red, Color.Yellow}, {ColourAt(Box(f, 1), 0), ColourAt(Box(f, 1), 1), ColourAt(Box(f, 1), 2), ColourAt(Box(f, 1), 3)})
                        Assert.Equal("8888", Box(f, 2).Text)
                        Click(f, f.Top12)

@@ -73,6 +73,9 @@ Public Class StartTests
                    b.SelectionStart = 1
                    b.SelectionLength = 1
                    f.COLB1.PerformClick()
+                   ' The selection stays, grown by its dot, and the preview shows the "2" (segment a) blue.
+                   Assert.Equal({1, 2}, {b.SelectionStart, b.SelectionLength})
+                   Assert.Equal({0, 0, 255}, Pixel(f, 1, 28, 3))
                    Assert.Equal({Color.Red, Color.Blue, Color.Blue, Color.Yellow}, {ColourAt(b, 0), ColourAt(b, 1), ColourAt(b, 2), ColourAt(b, 3)})
                    b.SelectionStart = 2
                    b.SelectionLength = 1
