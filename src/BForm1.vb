@@ -184,6 +184,7 @@ Public Class BForm1
         End If
 L1:
         MainForm.TextBox1.Text = GetINI("COMtext", "COM_Text9", "", LanguageFile)
+        If SerialPort1.IsOpen = True Then SerialPort1.Close()
         Me.Enabled = True
         Exit Sub
 L2:

@@ -252,9 +252,9 @@ break1:
     Public Sub ONMLoadB1(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim Ttext As String = ""
         Timer1.Enabled = False
-        ' A 26-byte reply that starts with CC is dropped without a message. When the expected
-        ' readback length is also 26 bytes, this branch is taken first and Eit_Data is not called.
-        If strDataS.Length = 52 Then
+        ' A 26-byte reply that starts with CC is dropped without a message, unless 26 bytes is the
+        ' expected readback length.
+        If strDataS.Length = 52 And strDataS.Length <> (((LED_8_ZLong) + LED_8_Mode_New) * LED_8_Groups + 1) * 2 Then
             If Mid(strDataS, 1, 2) = "CC" Then
                 strDataS = ""
             End If
@@ -671,6 +671,7 @@ break1:
                 x1 = x1 + 20
             End If
         Next
+        aa.Dispose()
     End Function
     Private Sub TxT1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
         RTF_name = CType(sender, RichTextBox)
@@ -766,7 +767,8 @@ break1:
         LED1 = Val(Replace(XC1.Name, "X", ""))
         If LED1 = LED_8_Groups Then Exit Sub
         LED_8_Groups = LED1
-        ' Rows are rebuilt from the INI, which SAVE_JMDATA writes only when the form closes.
+        ' Rows are rebuilt from the INI, so the rows being edited are saved to it first.
+        SAVE_JMDATA()
         ZS_ini(LED_8_Groups, "")
     End Sub
     Private Sub Sys_LED1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolS2.Click
@@ -811,7 +813,7 @@ break1:
                     Str3 = ""
 
                     If Str1 = "" Then
-                        Str1 = "        "
+                        Str1 = Space(LED_8_ZLong)
                     End If
                     Dim xx As Short = 0
                     For xyz = 1S To Str1.Length
@@ -889,8 +891,8 @@ break1:
                     Next
                     rt1.SelectionStart = rt1.TextLength
 
-                    ' An empty box is sent as 8 spaces with 12 white codes.
-                    If Str1 = "" Then : Str1 = "        " : Str4 = "111111111111111111111111111111111111" : End If
+                    ' An empty box is sent as LED_8_ZLong spaces with 12 white codes.
+                    If Str1 = "" Then : Str1 = Space(LED_8_ZLong) : Str4 = "111111111111111111111111111111111111" : End If
                     Dim xx As Short = 0
                     Dim bz As String = ""
                     For xyz = 1S To Str1.Length
@@ -991,6 +993,7 @@ break1:
         Else
 break1:
             TextBox1.Text = GetINI("COMtext", "COM_Text9", "", LanguageFile)
+            If SerialPort2.IsOpen Then SerialPort2.Close()
             Me.Enabled = True
         End If
     End Sub

@@ -311,6 +311,8 @@ FindEnd:
                 End If
             Next
         Next
+        kk.Dispose()
+        cod.Dispose()
         YL_COLORS = BTD
     End Function
 

@@ -170,6 +170,9 @@ Public Class SYSForm
 ' as an open or send failure.
 ErrHandler:
         TextBox1.Text = GetINI("COMtext", "COM_Text9", "", LanguageFile)
+        If SerialPort2.IsOpen Then
+            SerialPort2.Close()
+        End If
         Me.Enabled = True
         Timer1.Enabled = False
     End Sub
@@ -206,6 +209,9 @@ ErrHandler:
         End If
 ErrHandler:
         TextBox1.Text = GetINI("COMtext", "COM_Text9", "", LanguageFile)
+        If SerialPort2.IsOpen Then
+            SerialPort2.Close()
+        End If
         Me.Enabled = True
         Timer1.Enabled = False
 

@@ -64,7 +64,8 @@ Module Kernel32
         Return 1
     End Function
 
-    Public Function GetSystemDefaultLCID() As Long
+    ' The LCID is a 32-bit value, as kernel32 returns it.
+    Public Function GetSystemDefaultLCID() As Integer
         Return Globalization.CultureInfo.CurrentCulture.LCID
     End Function
 End Module

@@ -60,9 +60,9 @@ Public Class RowDataTests
                    Dim f As MainForm = Main()
                    Box(f, 1).Text = ""
                    LED_8_Groups = 2
-                   Assert.Equal("2020202020202020" & "38383838" & "FF", f.Send_Data())
+                   Assert.Equal("20202020" & "38383838" & "FF", f.Send_Data())
                    LED_RGB_R_Type = "RGB"
-                   Assert.Equal("F4F4F4F4F4F4F4F4" & "F0F0F0F0" & "FF", f.Send_Data())
+                   Assert.Equal("F4F4F4F4" & "F0F0F0F0" & "FF", f.Send_Data())
                End Sub)
     End Sub
 End Class

@@ -62,6 +62,16 @@ Public Class SerialTests
                        Click(f, f.Top12)
                        Assert.Equal("Read back successfully", f.TextBox1.Text)
                    End Using
+                   ' Five groups of five digits: a 26-byte reply.
+                   Using line As New DisplayLine("5 5 0 0")
+                       Dim f As MainForm = Main()
+                       Click(f, f.Top11)
+                       Click(f, f.Top13)
+                       Box(f, 1).Text = "9"
+                       Click(f, f.Top12)
+                       Assert.Equal("Read back successfully", f.TextBox1.Text)
+                       Assert.Equal("88888", Box(f, 1).Text)
+                   End Using
                End Sub, Row1)
     End Sub
 

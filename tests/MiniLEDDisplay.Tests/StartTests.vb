@@ -127,6 +127,11 @@ Public Class StartTests
                    Assert.Equal(Color.Lime, ColourAt(Box(f, 3), 2))
                    Assert.Equal("Baz", Row(f, 3).Controls("NT").Text)
                    Assert.Equal("12.34", Box(f, 1).Text)
+                   ' A new group count keeps the rows being edited.
+                   Box(f, 1).Text = "5"
+                   f.X5.PerformClick()
+                   Assert.Equal(5, f.FPanel1.Controls.Count)
+                   Assert.Equal("5", Box(f, 1).Text)
                End Sub, Row1)
     End Sub
 End Class
