@@ -1,6 +1,6 @@
 Imports System.IO.Ports
 Public Class BForm1
-    Private Sub SerialPort2_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
+    Private Sub SerialPort1_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
         Dim n As Integer
         Dim i As Short
         n = SerialPort1.BytesToRead

@@ -414,7 +414,7 @@ break1:
             U_Pli.Image = YL_LED_NEW(Ttext, colo)
         Next
     End Function
-    Private Sub GuJian_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub MainForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         ' Rows are saved before the counts. ZS_ini reads rows 1 to LED_8_Groups from the same
         ' file.
@@ -422,7 +422,7 @@ break1:
         WriteINI("System", "LED_8_Groups", LED_8_Groups, SySpath)
         WriteINI("System", "LED_8_ZLong", LED_8_ZLong, SySpath)
     End Sub
-    Private Sub GuJian_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = "DigitLED Display V1.12T"
         LED_8_Groups = GetINI("System", "LED_8_Groups", "", SySpath)
         LED_8_ZLong = GetINI("System", "LED_8_ZLong", "", SySpath)
@@ -771,11 +771,11 @@ break1:
         SAVE_JMDATA()
         ZS_ini(LED_8_Groups, "")
     End Sub
-    Private Sub Sys_LED1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolS2.Click
+    Private Sub BrightnessTool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolS2.Click
         ShowForm(BForm1, False, Me)
         Me.Enabled = False
     End Sub
-    Private Sub LED_Sys1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolS3.Click
+    Private Sub HardwareTool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolS3.Click
         ShowForm(LoginForm1, False, Me)
         LoginForm1.Show()
         Me.Enabled = False
@@ -971,7 +971,7 @@ break1:
         End If
     End Sub
 
-    Private Sub JiaoShiLED2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Top12.Click, ToolT1.Click
+    Private Sub ReadLEDTool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Top12.Click, ToolT1.Click
         On Error GoTo break1
 
         Dim i2 As String = ""

@@ -72,12 +72,12 @@ Public Class SYSForm
 
     End Sub
 
-    Private Sub Form2_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub SYSForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         MainForm.Enabled = True
         MainForm.FPanel1.Focus()
     End Sub
 
-    Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SYSForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.Text = GetINI("MENU", "TOOLS17", "", LanguageFile)
         GroupBox2.Text = Me.Text
