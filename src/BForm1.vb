@@ -14,11 +14,11 @@ Public Class BForm1
         ' here and is left to the timeout.
         If strDataS.Length = 2 Then
             ' DataReceived runs off the UI thread, so the result is handed to the form thread.
-            Me.BeginInvoke(New EventHandler(AddressOf Me.ONMLoadB1), SerialPort1.BytesToRead, EventArgs.Empty)
+            Me.BeginInvoke(New EventHandler(AddressOf Me.Data_Reply), SerialPort1.BytesToRead, EventArgs.Empty)
         End If
     End Sub
 
-    Sub ONMLoadB1(ByVal sender As Object, ByVal e As EventArgs)
+    Sub Data_Reply(ByVal sender As Object, ByVal e As EventArgs)
         Dim tmpsrt As String = ""
         ' Stopping the timer first keeps the timeout message from overwriting this result.
         Timer1.Enabled = False

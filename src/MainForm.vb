@@ -31,11 +31,11 @@ Public Class MainForm
         If strDataS.Length = 28 Then
             ' DataReceived runs on a worker thread, so parsing and UI updates are marshalled to
             ' the form with BeginInvoke.
-            Me.BeginInvoke(New EventHandler(AddressOf ONMLoadB), ComSP1.BytesToRead, EventArgs.Empty)
+            Me.BeginInvoke(New EventHandler(AddressOf Find_Reply), ComSP1.BytesToRead, EventArgs.Empty)
         End If
 break1:
     End Sub
-    Sub ONMLoadB(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub Find_Reply(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim Sdd As Integer = 0
         If strDataS.Length = 28 Then
 
@@ -242,14 +242,14 @@ break1:
         For i = 0S To CShort(UBound(mRecvByte))
             strDataS = strDataS & IIf(mRecvByte(i) > &HF, Hex(mRecvByte(i)), "0" & Hex(mRecvByte(i)))
         Next
-        ' ONMLoadB1 runs only when the accumulated hex text is exactly COM_Longs bytes long, so
+        ' Data_Reply runs only when the accumulated hex text is exactly COM_Longs bytes long, so
         ' COM_Longs must be set before the request is written.
         If strDataS.Length = COM_Longs * 2 Then
-            Me.BeginInvoke(New EventHandler(AddressOf ONMLoadB1), SerialPort2.BytesToRead, EventArgs.Empty)
+            Me.BeginInvoke(New EventHandler(AddressOf Data_Reply), SerialPort2.BytesToRead, EventArgs.Empty)
         End If
     End Sub
 
-    Public Sub ONMLoadB1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub Data_Reply(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim Ttext As String = ""
         Timer1.Enabled = False
         ' A 26-byte reply that starts with CC is dropped without a message, unless 26 bytes is the
@@ -957,7 +957,7 @@ break1:
             ' and payload only, without the 7F bytes.
             Hexsj = "7F" & Hexsj & JYda(Hexsj) & "7F"
             Fsend1()
-            ' Timer1 (2000 ms) is the reply timeout. The form stays disabled until ONMLoadB1 or
+            ' Timer1 (2000 ms) is the reply timeout. The form stays disabled until Data_Reply or
             ' Timer1_Tick re-enables it.
             Timer1.Enabled = True
             TextBox1.Text = GetINI("COMtext", "COM_Text1", "", LanguageFile)

@@ -19,10 +19,10 @@ Public Class SYSForm
         ' when it reaches exactly COM_Longs bytes. If a chunk overshoots that count, the match
         ' never happens and Timer1 ends the exchange after 2 seconds.
         If strData.Length = COM_Longs * 2 Then
-            BeginInvoke(New EventHandler(AddressOf ONMLoadB1), SerialPort2.BytesToRead, EventArgs.Empty)
+            BeginInvoke(New EventHandler(AddressOf Data_Reply), SerialPort2.BytesToRead, EventArgs.Empty)
         End If
     End Sub
-    Sub ONMLoadB1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub Data_Reply(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim kz1 As String = ""
         Timer1.Enabled = False
