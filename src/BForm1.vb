@@ -23,10 +23,10 @@ Public Class BForm1
         ' Stopping the timer first keeps the timeout message from overwriting this result.
         Timer1.Enabled = False
         If strDataS = "CC" Then
-            MainForm.TextBox1.Text = GetINI("COMtext", "COM_Text11", "", LanguageFile)
+            MainForm.StatusLabel1.Text = GetINI("COMtext", "COM_Text11", "", LanguageFile)
         ElseIf strDataS = "EE" Then
             Timer1.Enabled = False
-            MainForm.TextBox1.Text = GetINI("COMtext", "COM_Text12", "", LanguageFile)
+            MainForm.StatusLabel1.Text = GetINI("COMtext", "COM_Text12", "", LanguageFile)
         End If
         If SerialPort1.IsOpen = True Then SerialPort1.Close()
         Me.Enabled = True
@@ -151,12 +151,12 @@ Public Class BForm1
         Dim strTemp As String = ""
         Dim Dcom As String = ""
         Dim CS As String
-        MainForm.TextBox1.Text = GetINI("COMtext", "COM_Text6", "", LanguageFile)
+        MainForm.StatusLabel1.Text = GetINI("COMtext", "COM_Text6", "", LanguageFile)
         ' The form stays disabled until a reply, the timeout or an error re-enables it.
         Me.Enabled = False
         Dcom = LED_Find_Com()
         If Dcom <> "" Then
-            MainForm.TextBox1.Text = GetINI("COMtext", "COM_Text7", "", LanguageFile)
+            MainForm.StatusLabel1.Text = GetINI("COMtext", "COM_Text7", "", LanguageFile)
             SerialPort1.PortName = Dcom  '串口号
             If SerialPort1.IsOpen = False Then
                 SerialPort1.Open()
@@ -183,19 +183,19 @@ Public Class BForm1
             GoTo L2
         End If
 L1:
-        MainForm.TextBox1.Text = GetINI("COMtext", "COM_Text9", "", LanguageFile)
+        MainForm.StatusLabel1.Text = GetINI("COMtext", "COM_Text9", "", LanguageFile)
         If SerialPort1.IsOpen = True Then SerialPort1.Close()
         Me.Enabled = True
         Exit Sub
 L2:
-        MainForm.TextBox1.Text = GetINI("COMtext", "COM_Text1", "", LanguageFile)
+        MainForm.StatusLabel1.Text = GetINI("COMtext", "COM_Text1", "", LanguageFile)
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Timer1.Enabled = False
         strDataS = ""
         Me.Enabled = True
-        MainForm.TextBox1.Text = GetINI("COMtext", "COM_Text10", "", LanguageFile)
+        MainForm.StatusLabel1.Text = GetINI("COMtext", "COM_Text10", "", LanguageFile)
         If SerialPort1.IsOpen = True Then SerialPort1.Close()
     End Sub
 End Class

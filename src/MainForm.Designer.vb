@@ -28,7 +28,7 @@ Partial Class MainForm
         Me.Timer2 = New System.Windows.Forms.Timer(Me.components)
         Me.Label3 = New System.Windows.Forms.Label
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip
-        Me.TextBox1 = New System.Windows.Forms.ToolStripStatusLabel
+        Me.StatusLabel1 = New System.Windows.Forms.ToolStripStatusLabel
         Me.Jindu1 = New System.Windows.Forms.ToolStripProgressBar
         Me.SerialPort3 = New System.IO.Ports.SerialPort(Me.components)
         Me.SerialPort2 = New System.IO.Ports.SerialPort(Me.components)
@@ -104,26 +104,26 @@ Partial Class MainForm
         '
         'StatusStrip1
         '
-        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TextBox1, Me.Jindu1})
+        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.StatusLabel1, Me.Jindu1})
         Me.StatusStrip1.Location = New System.Drawing.Point(0, 576)
         Me.StatusStrip1.Name = "StatusStrip1"
         Me.StatusStrip1.Size = New System.Drawing.Size(724, 26)
         Me.StatusStrip1.TabIndex = 14
         Me.StatusStrip1.Text = "StatusStrip1"
         '
-        'TextBox1
+        'StatusLabel1
         '
-        Me.TextBox1.BackColor = System.Drawing.SystemColors.Control
-        Me.TextBox1.BorderSides = CType((((System.Windows.Forms.ToolStripStatusLabelBorderSides.Left Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Top) _
+        Me.StatusLabel1.BackColor = System.Drawing.SystemColors.Control
+        Me.StatusLabel1.BorderSides = CType((((System.Windows.Forms.ToolStripStatusLabelBorderSides.Left Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Top) _
                     Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Right) _
                     Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Bottom), System.Windows.Forms.ToolStripStatusLabelBorderSides)
-        Me.TextBox1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
-        Me.TextBox1.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.Size = New System.Drawing.Size(557, 21)
-        Me.TextBox1.Spring = True
-        Me.TextBox1.Text = "状态:"
-        Me.TextBox1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.StatusLabel1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.StatusLabel1.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.StatusLabel1.Name = "StatusLabel1"
+        Me.StatusLabel1.Size = New System.Drawing.Size(557, 21)
+        Me.StatusLabel1.Spring = True
+        Me.StatusLabel1.Text = "状态:"
+        Me.StatusLabel1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'Jindu1
         '
@@ -559,7 +559,7 @@ Partial Class MainForm
     Friend WithEvents Timer2 As System.Windows.Forms.Timer
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
-    Friend WithEvents TextBox1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents StatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents SerialPort3 As System.IO.Ports.SerialPort
     Friend WithEvents SerialPort2 As System.IO.Ports.SerialPort
     Friend WithEvents Top1 As System.Windows.Forms.ToolStrip

@@ -75,7 +75,7 @@ break1:
                 Strss = GetINI("COMtext", "COM_Text7", "", LanguageFile) & LED_8_Groups & GetINI("MENU", "TOOLS0", "", LanguageFile) & " x " & LED_8_ZLong & GetINI("MENU", "TOOLS00", "", LanguageFile)
                 Strss = Strss & "," & GetINI("MENU", "TOOLS23", "", LanguageFile)
                 If LED_RGB_R_Type = "R" Then Strss = Strss & "S" Else Strss = Strss & "RGB"
-                TextBox1.Text = Strss & " ( " & GetINI("COMtext", "COM_Text8", "", LanguageFile) & "V" & Str2 & ")"
+                StatusLabel1.Text = Strss & " ( " & GetINI("COMtext", "COM_Text8", "", LanguageFile) & "V" & Str2 & ")"
                 If ComSP1.IsOpen Then ComSP1.Close()
             End If
             strDataS = ""
@@ -260,15 +260,15 @@ break1:
             End If
         ElseIf strDataS.Length = (((LED_8_ZLong) + LED_8_Mode_New) * LED_8_Groups + 1) * 2 Then
             If Mid(strDataS, 1, 2) = "CC" Then
-                TextBox1.Text = GetINI("COMtext", "COM_Text4", "", LanguageFile)
+                StatusLabel1.Text = GetINI("COMtext", "COM_Text4", "", LanguageFile)
                 Eit_Data(Mid(strDataS, 3, strDataS.Length - 2))
             End If
         Else
             If strDataS = "CC" Then
-                TextBox1.Text = GetINI("COMtext", "COM_Text3", "", LanguageFile)
+                StatusLabel1.Text = GetINI("COMtext", "COM_Text3", "", LanguageFile)
             ElseIf strDataS = "EE" Then
                 Timer1.Enabled = False
-                TextBox1.Text = GetINI("COMtext", "COM_Text2", "", LanguageFile)
+                StatusLabel1.Text = GetINI("COMtext", "COM_Text2", "", LanguageFile)
             End If
         End If
         ' Every path ends by closing the port and re-enabling the form. This pairs with Me.Enabled
@@ -784,12 +784,12 @@ break1:
 
         Dim i2 As String
         Me.Enabled = False
-        TextBox1.Text = GetINI("COMtext", "COM_Text6", "", LanguageFile)
+        StatusLabel1.Text = GetINI("COMtext", "COM_Text6", "", LanguageFile)
         strDataS = ""
         i2 = LED_Find_Com()
         If i2 <> "" Then
         Else
-            TextBox1.Text = GetINI("COMtext", "COM_Text9", "", LanguageFile)
+            StatusLabel1.Text = GetINI("COMtext", "COM_Text9", "", LanguageFile)
         End If
         Me.Enabled = True
     End Sub
@@ -939,11 +939,11 @@ break1:
         Dim Com1 As String = ""
         Dim Tmmp1 As String = ""
         Dim i2 As String
-        TextBox1.Text = GetINI("COMtext", "COM_Text6", "", LanguageFile)
+        StatusLabel1.Text = GetINI("COMtext", "COM_Text6", "", LanguageFile)
         Me.Enabled = False
         i2 = LED_Find_Com()
         If i2 <> "" Then
-            TextBox1.Text = GetINI("COMtext", "COM_Text7", "", LanguageFile)
+            StatusLabel1.Text = GetINI("COMtext", "COM_Text7", "", LanguageFile)
             SerialPort2.PortName = i2
             If SerialPort2.IsOpen = False Then
                 SerialPort2.Open()
@@ -960,12 +960,12 @@ break1:
             ' Timer1 (2000 ms) is the reply timeout. The form stays disabled until Data_Reply or
             ' Timer1_Tick re-enables it.
             Timer1.Enabled = True
-            TextBox1.Text = GetINI("COMtext", "COM_Text1", "", LanguageFile)
+            StatusLabel1.Text = GetINI("COMtext", "COM_Text1", "", LanguageFile)
         Else
 ' Any runtime error jumps to this label inside the Else block, so failures show the same message
 ' as "no display found".
 break1:
-            TextBox1.Text = GetINI("COMtext", "COM_Text9", "", LanguageFile)
+            StatusLabel1.Text = GetINI("COMtext", "COM_Text9", "", LanguageFile)
             If SerialPort2.IsOpen Then SerialPort2.Close()
             Me.Enabled = True
         End If
@@ -975,11 +975,11 @@ break1:
         On Error GoTo break1
 
         Dim i2 As String = ""
-        TextBox1.Text = GetINI("COMtext", "COM_Text6", "", LanguageFile)
+        StatusLabel1.Text = GetINI("COMtext", "COM_Text6", "", LanguageFile)
         Me.Enabled = False
         i2 = LED_Find_Com()
         If i2 <> "" Then
-            TextBox1.Text = GetINI("COMtext", "COM_Text7", "", LanguageFile)
+            StatusLabel1.Text = GetINI("COMtext", "COM_Text7", "", LanguageFile)
             SerialPort2.PortName = i2
             If SerialPort2.IsOpen = False Then
                 SerialPort2.Open()
@@ -989,10 +989,10 @@ break1:
             Hexsj = "7F" & Hexsj & JYda(Hexsj) & "7F"
             Fsend1()
             Timer1.Enabled = True
-            TextBox1.Text = GetINI("COMtext", "COM_Text1", "", LanguageFile)
+            StatusLabel1.Text = GetINI("COMtext", "COM_Text1", "", LanguageFile)
         Else
 break1:
-            TextBox1.Text = GetINI("COMtext", "COM_Text9", "", LanguageFile)
+            StatusLabel1.Text = GetINI("COMtext", "COM_Text9", "", LanguageFile)
             If SerialPort2.IsOpen Then SerialPort2.Close()
             Me.Enabled = True
         End If
@@ -1002,7 +1002,7 @@ break1:
         ' The timeout discards any partial reply so the next request starts from an empty buffer.
         Timer1.Enabled = False
         strDataS = ""
-        TextBox1.Text = GetINI("COMtext", "COM_Text10", "", LanguageFile)
+        StatusLabel1.Text = GetINI("COMtext", "COM_Text10", "", LanguageFile)
         If SerialPort2.IsOpen Then SerialPort2.Close()
         Me.Enabled = True
     End Sub

@@ -279,7 +279,7 @@ FindEnd:
 
         MainForm.Label4.Text = GetINI("MENU", "TOOLS7", "", LanguageFile)
         MainForm.Label5.Text = GetINI("MENU", "TOOLS8", "", LanguageFile)
-        MainForm.TextBox1.Text = GetINI("COMtext", "COMtext0", "", LanguageFile)
+        MainForm.StatusLabel1.Text = GetINI("COMtext", "COMtext0", "", LanguageFile)
     End Function
 
     '图片按亮度转成点阵

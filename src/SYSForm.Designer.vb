@@ -36,7 +36,7 @@ Partial Class SYSForm
         Me.SerialPort2 = New System.IO.Ports.SerialPort(Me.components)
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip
-        Me.TextBox1 = New System.Windows.Forms.ToolStripStatusLabel
+        Me.StatusLabel1 = New System.Windows.Forms.ToolStripStatusLabel
         Me.CB4 = New System.Windows.Forms.ComboBox
         Me.Label4 = New System.Windows.Forms.Label
         Me.GroupBox2.SuspendLayout()
@@ -149,7 +149,7 @@ Partial Class SYSForm
         '
         'StatusStrip1
         '
-        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TextBox1})
+        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.StatusLabel1})
         Me.StatusStrip1.Location = New System.Drawing.Point(0, 247)
         Me.StatusStrip1.Name = "StatusStrip1"
         Me.StatusStrip1.Padding = New System.Windows.Forms.Padding(1, 0, 16, 0)
@@ -157,17 +157,17 @@ Partial Class SYSForm
         Me.StatusStrip1.TabIndex = 15
         Me.StatusStrip1.Text = "StatusStrip1"
         '
-        'TextBox1
+        'StatusLabel1
         '
-        Me.TextBox1.BackColor = System.Drawing.SystemColors.Control
-        Me.TextBox1.BorderSides = System.Windows.Forms.ToolStripStatusLabelBorderSides.All
-        Me.TextBox1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
-        Me.TextBox1.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.Size = New System.Drawing.Size(442, 19)
-        Me.TextBox1.Spring = True
-        Me.TextBox1.Text = "状态:"
-        Me.TextBox1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.StatusLabel1.BackColor = System.Drawing.SystemColors.Control
+        Me.StatusLabel1.BorderSides = System.Windows.Forms.ToolStripStatusLabelBorderSides.All
+        Me.StatusLabel1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.StatusLabel1.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.StatusLabel1.Name = "StatusLabel1"
+        Me.StatusLabel1.Size = New System.Drawing.Size(442, 19)
+        Me.StatusLabel1.Spring = True
+        Me.StatusLabel1.Text = "状态:"
+        Me.StatusLabel1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'CB4
         '
@@ -221,7 +221,7 @@ Partial Class SYSForm
     Friend WithEvents SerialPort2 As System.IO.Ports.SerialPort
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
-    Friend WithEvents TextBox1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents StatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents CB1 As System.Windows.Forms.ComboBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents CB2 As System.Windows.Forms.ComboBox

@@ -44,14 +44,14 @@ Public Class SYSForm
                     CB4.SelectedIndex = 0
                 End If
 
-                TextBox1.Text = GetINI("COMtext", "COM_Text4", "", LanguageFile)
+                StatusLabel1.Text = GetINI("COMtext", "COM_Text4", "", LanguageFile)
             End If
         Else
             ' A write is acknowledged by the single byte CC.
             If strData = "CC" Then
-                TextBox1.Text = GetINI("COMtext", "COM_Text11", "", LanguageFile)
+                StatusLabel1.Text = GetINI("COMtext", "COM_Text11", "", LanguageFile)
             Else
-                TextBox1.Text = GetINI("COMtext", "COM_Text12", "", LanguageFile)
+                StatusLabel1.Text = GetINI("COMtext", "COM_Text12", "", LanguageFile)
             End If
         End If
         strData = ""
@@ -81,7 +81,7 @@ Public Class SYSForm
 
         Me.Text = GetINI("MENU", "TOOLS17", "", LanguageFile)
         GroupBox2.Text = Me.Text
-        TextBox1.Text = GetINI("MENU", "TOOLS0", "", LanguageFile)
+        StatusLabel1.Text = GetINI("MENU", "TOOLS0", "", LanguageFile)
         Label1.Text = GetINI("MENU", "TOOLS18", "", LanguageFile)
         Label2.Text = GetINI("MENU", "TOOLS19", "", LanguageFile)
         Label3.Text = GetINI("MENU", "TOOLS20", "", LanguageFile)
@@ -136,7 +136,7 @@ Public Class SYSForm
         Timer1.Enabled = False
         strData = ""
         Me.Enabled = True
-        TextBox1.Text = GetINI("COMtext", "COM_Text10", "", LanguageFile)
+        StatusLabel1.Text = GetINI("COMtext", "COM_Text10", "", LanguageFile)
         If SerialPort2.IsOpen Then
             SerialPort2.Close()
         End If
@@ -145,12 +145,12 @@ Public Class SYSForm
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         On Error GoTo ErrHandler
         Dim portName As String = ""
-        TextBox1.Text = GetINI("COMtext", "COM_Text6", "", LanguageFile)
+        StatusLabel1.Text = GetINI("COMtext", "COM_Text6", "", LanguageFile)
         ' The form stays disabled until a reply arrives, Timer1 fires, or an error occurs.
         Me.Enabled = False
         portName = LED_Find_Com()
         If portName <> "" Then
-            TextBox1.Text = GetINI("COMtext", "COM_Text7", "", LanguageFile)
+            StatusLabel1.Text = GetINI("COMtext", "COM_Text7", "", LanguageFile)
             SerialPort2.PortName = portName
             If Not SerialPort2.IsOpen Then
                 SerialPort2.Open()
@@ -169,7 +169,7 @@ Public Class SYSForm
 ' An empty port name also falls through to this handler, so "no port found" shows the same message
 ' as an open or send failure.
 ErrHandler:
-        TextBox1.Text = GetINI("COMtext", "COM_Text9", "", LanguageFile)
+        StatusLabel1.Text = GetINI("COMtext", "COM_Text9", "", LanguageFile)
         If SerialPort2.IsOpen Then
             SerialPort2.Close()
         End If
@@ -180,11 +180,11 @@ ErrHandler:
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         On Error GoTo ErrHandler
         Dim portName As String = ""
-        TextBox1.Text = GetINI("COMtext", "COM_Text1", "", LanguageFile)
+        StatusLabel1.Text = GetINI("COMtext", "COM_Text1", "", LanguageFile)
         Me.Enabled = False
         portName = LED_Find_Com()
         If portName <> "" Then
-            TextBox1.Text = GetINI("COMtext", "COM_Text7", "", LanguageFile)
+            StatusLabel1.Text = GetINI("COMtext", "COM_Text7", "", LanguageFile)
             SerialPort2.PortName = portName
             If Not SerialPort2.IsOpen Then
                 SerialPort2.Open()
@@ -208,7 +208,7 @@ ErrHandler:
             Exit Sub
         End If
 ErrHandler:
-        TextBox1.Text = GetINI("COMtext", "COM_Text9", "", LanguageFile)
+        StatusLabel1.Text = GetINI("COMtext", "COM_Text9", "", LanguageFile)
         If SerialPort2.IsOpen Then
             SerialPort2.Close()
         End If

@@ -44,17 +44,17 @@ Public Class HardwareTests
                        Login(f, "888888")
                        Dim s As SYSForm = MiniLED_Display升级软件.My.Forms.SYSForm
                        SerialTests.Click(s, s.Button1)
-                       Assert.Equal("Read back successfully", s.TextBox1.Text)
+                       Assert.Equal("Read back successfully", s.StatusLabel1.Text)
                        Assert.Equal({4, 5, 1, 1}, {s.CB1.SelectedIndex, s.CB2.SelectedIndex, s.CB3.SelectedIndex, s.CB4.SelectedIndex})
                        s.CB1.SelectedIndex = 1
                        s.CB2.SelectedIndex = 7
                        s.CB3.SelectedIndex = 0
                        s.CB4.SelectedIndex = 0
                        SerialTests.Click(s, s.Button2)
-                       Assert.Equal("Set successfully", s.TextBox1.Text)
+                       Assert.Equal("Set successfully", s.StatusLabel1.Text)
                        s.Close()
                        SerialTests.Click(f, f.Top11)
-                       Assert.Equal("Display found:2Groups x 8Digits,Colour type:S ( Version:V1.2)", f.TextBox1.Text)
+                       Assert.Equal("Display found:2Groups x 8Digits,Colour type:S ( Version:V1.2)", f.StatusLabel1.Text)
                    End Using
                End Sub)
     End Sub

@@ -9,7 +9,7 @@ Public Class StartTests
                    Assert.Equal("Settings(&S)", f.SetTool.Text)
                    Assert.Equal("Find display", f.Top11.Text)
                    Assert.Equal("Data", f.Label5.Text)
-                   Assert.Equal("Status:", f.TextBox1.Text)
+                   Assert.Equal("Status:", f.StatusLabel1.Text)
                    Assert.Equal(3, f.FPanel1.Controls.Count)
                    Assert.Equal("Foo", Row(f, 1).Controls("NT").Text)
                    Assert.Equal("0#", Row(f, 2).Controls("NT").Text)
