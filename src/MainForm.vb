@@ -594,10 +594,10 @@ break1:
         U_Pli = Pli1
     End Function
     Private Sub Pli1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim Drag1 As PictureBox
+        Dim Pli1 As PictureBox
         Dim txt1 As RichTextBox
-        Drag1 = CType(sender, PictureBox)
-        txt1 = Drag1.Parent.Controls.Item("TxT1")
+        Pli1 = CType(sender, PictureBox)
+        txt1 = Pli1.Parent.Controls.Item("TxT1")
         txt1.Focus()
         txt1.SelectionStart = txt1.TextLength
     End Sub
@@ -677,15 +677,15 @@ break1:
         RTF_name = CType(sender, RichTextBox)
     End Sub
     Private Sub TxT1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        Dim RCaa As RichTextBox
-        RCaa = CType(sender, RichTextBox)
-        Dim UUb As String
-        UUb = RCaa.Text
+        Dim BoxT As RichTextBox
+        BoxT = CType(sender, RichTextBox)
+        Dim Ttext As String
+        Ttext = BoxT.Text
         Dim ii As Short
 
         Dim Num1 As Short = 0
-        For ii = 1S To UUb.Length
-            If Mid(UUb, ii, 1) <> "." Then
+        For ii = 1S To Ttext.Length
+            If Mid(Ttext, ii, 1) <> "." Then
                 Num1 = Num1 + 1S
             End If
         Next
@@ -694,7 +694,7 @@ break1:
         If Char.IsNumber(e.KeyChar) Or e.KeyChar = Chr(8) Then
             If Char.IsNumber(e.KeyChar) Then
                 If Num1 = LED_8_ZLong Then
-                    If RCaa.SelectionLength = 0 Then e.Handled = True
+                    If BoxT.SelectionLength = 0 Then e.Handled = True
                 End If
             End If
         Else
@@ -703,7 +703,7 @@ break1:
 
                 Case "."c
                     ' Only one decimal point is allowed per box.
-                    If InStr(RCaa.Text, ".") <> 0 Then e.Handled = True
+                    If InStr(BoxT.Text, ".") <> 0 Then e.Handled = True
                 Case " "c
                     If Num1 = LED_8_ZLong Then e.Handled = True
                 Case Else
@@ -721,20 +721,20 @@ break1:
         Pli1 = CType(BoxT.Parent.Controls.Item("Pli"), PictureBox)
 
         Dim Num1 As Short = 0
-        Dim UUb As String
-        UUb = BoxT.Text
+        Dim Ttext As String
+        Ttext = BoxT.Text
         Dim ii As Short
         Dim LNum As Short
 
-        For ii = 1S To UUb.Length
-            If Mid(UUb, ii, 1) <> "." Then
+        For ii = 1S To Ttext.Length
+            If Mid(Ttext, ii, 1) <> "." Then
                 Num1 = Num1 + 1S
             End If
         Next
         ' The preview is padded with spaces to LED_8_ZLong non-dot characters. Example: "12.3"
         ' with 5 digits becomes "12.3  ".
         For ii = Num1 To LED_8_ZLong - 1S
-            UUb = UUb & " "
+            Ttext = Ttext & " "
         Next
         ' colo holds 21 entries. YL_LED_NEW reads one colour per character, so the padded text
         ' must stay within 21 characters.
@@ -745,7 +745,7 @@ break1:
         TxT2 = BoxT
         Dim Caret As Integer = BoxT.SelectionStart
         Dim Selected As Integer = BoxT.SelectionLength
-        For ii = 1S To UUb.Length
+        For ii = 1S To Ttext.Length
             If ii <= TxT2.TextLength Then
                 TxT2.SelectionStart = ii - 1S
                 TxT2.SelectionLength = 1
@@ -756,7 +756,7 @@ break1:
         Next
         BoxT.SelectionStart = Caret
         BoxT.SelectionLength = Selected
-        Pli1.Image = YL_LED_NEW(UUb, colo)
+        Pli1.Image = YL_LED_NEW(Ttext, colo)
     End Sub
     Private Sub X1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles X1.Click, X3.Click, X4.Click, X2.Click, X5.Click, X6.Click, X7.Click, X8.Click
         Dim XC1 As New ToolStripMenuItem
@@ -1006,20 +1006,20 @@ break1:
         If SerialPort2.IsOpen Then SerialPort2.Close()
         Me.Enabled = True
     End Sub
-    Function GetOsType() As String
+    Function GetOsLanguage() As String
         ' The system LCID in hex picks the language file name. 804 maps to Simplified Chinese, 404
         ' and C04 to Traditional Chinese, and everything else to English.
         Select Case Hex(GetSystemDefaultLCID)
             Case "804"
-                GetOsType = "Simplified Chinese"
+                GetOsLanguage = "Simplified Chinese"
             Case "404"
-                GetOsType = "Traditional Chinese"
+                GetOsLanguage = "Traditional Chinese"
             Case "C04"
-                GetOsType = "Traditional Chinese"
+                GetOsLanguage = "Traditional Chinese"
             Case "409"
-                GetOsType = "English"
+                GetOsLanguage = "English"
             Case Else
-                GetOsType = "English"
+                GetOsLanguage = "English"
         End Select
     End Function
     Function Lang_Ture(ByVal m As Short) As Short
@@ -1054,7 +1054,7 @@ break1:
         LTOOLS3.Text = "Traditional Chinese"
         Lang_n = GetINI("System", "Language", "", SysFile)
         If Lang_n = "auto" Then
-            Lang_n = GetOsType()
+            Lang_n = GetOsLanguage()
             Lang_Ture(0)
         Else
             If Lang_n = "English" Then
@@ -1074,7 +1074,7 @@ break1:
 
     Private Sub LTOOLS0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LTOOLS0.Click
         Dim Lang_n As String
-        Lang_n = GetOsType()
+        Lang_n = GetOsLanguage()
         If LTOOLS0.Checked <> True Then
             LanguageFile = My.Application.Info.DirectoryPath & "\Language\" & Lang_n & ".ini"
             ' If the file is missing, English.ini is used. If that is missing too, the application
@@ -1138,25 +1138,25 @@ break1:
     End Sub
     Private Sub COLR1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles COLR1.Click, COLG1.Click, COLB1.Click, COLRG1.Click, COLRB1.Click, COLGB1.Click, COLRGB1.Click
         Dim CL1 As Color
-        Dim CCCC As ToolStripButton
+        Dim ColorButton As ToolStripButton
         Dim m As Short
-        CCCC = CType(sender, ToolStripButton)
+        ColorButton = CType(sender, ToolStripButton)
 
         If RTF_name.Name = "LSRTF1" Then Exit Sub
 
-        If CCCC.Name = "COLR1" Then
+        If ColorButton.Name = "COLR1" Then
             CL1 = Color.Red
-        ElseIf CCCC.Name = "COLG1" Then
+        ElseIf ColorButton.Name = "COLG1" Then
             CL1 = Color.Lime
-        ElseIf CCCC.Name = "COLB1" Then
+        ElseIf ColorButton.Name = "COLB1" Then
             CL1 = Color.Blue
-        ElseIf CCCC.Name = "COLRG1" Then
+        ElseIf ColorButton.Name = "COLRG1" Then
             CL1 = Color.Yellow
-        ElseIf CCCC.Name = "COLRB1" Then
+        ElseIf ColorButton.Name = "COLRB1" Then
             CL1 = Color.Fuchsia
-        ElseIf CCCC.Name = "COLGB1" Then
+        ElseIf ColorButton.Name = "COLGB1" Then
             CL1 = Color.Cyan
-        ElseIf CCCC.Name = "COLRGB1" Then
+        ElseIf ColorButton.Name = "COLRGB1" Then
             CL1 = Color.White
         Else
             CL1 = Color.White

@@ -129,22 +129,22 @@ Module Module1
     '十六进制数据 总校验
     Public Function JYda(ByVal strda As String) As String
         JYda = ""
-        Dim DedtrJY As Long = 0
-        Dim IHdxe As String = ""
+        Dim Sum As Long = 0
+        Dim SumHex As String = ""
         Dim ib As Integer
         ib = strda.Length
         ' The string is read in two-digit pairs. With an odd length, the last pair is a single
         ' digit.
         For ia As Integer = 1 To ib Step 2
-            DedtrJY = DedtrJY + HexToDec(Mid(strda, ia, 2))
+            Sum = Sum + HexToDec(Mid(strda, ia, 2))
         Next
         ' Only the low byte of the sum is kept. For example, "0102FF" gives 1+2+255 = 258, Hex
         ' "102", so the result is "02". A sum of 5 becomes "05".
-        IHdxe = Hex(DedtrJY)
-        If IHdxe.Length < 2 Then
-            JYda = "0" & IHdxe
+        SumHex = Hex(Sum)
+        If SumHex.Length < 2 Then
+            JYda = "0" & SumHex
         Else
-            JYda = Mid(IHdxe, IHdxe.Length - 1, 2)
+            JYda = Mid(SumHex, SumHex.Length - 1, 2)
         End If
         ' A checksum of 7F is never returned; it is sent as 7E instead. The probe frame in
         ' LED_Find_Com begins and ends with 7F.
@@ -186,15 +186,14 @@ ERR99:
 
 
     '查询端口OK
-    Public Function COM_Ture() As Boolean
-        ' The result is inverted: False means the port opened and is left open, and True means
-        ' Open raised an error.
-        On Error GoTo COM_Ture_NG
-        COM_Ture = False
+    Public Function COM_Open_NG() As Boolean
+        ' False means the port opened and is left open, and True means Open raised an error.
+        On Error GoTo COM_NG
+        COM_Open_NG = False
         MainForm.ComSP1.Open()
         Exit Function
-COM_Ture_NG:
-        COM_Ture = True
+COM_NG:
+        COM_Open_NG = True
     End Function
 
     '循环检查端口对应的值
@@ -216,7 +215,7 @@ COM_Ture_NG:
             MainForm.ComSP1.PortName = CoI
             ' Value runs from 1 to Count, which stays within Maximum.
             MainForm.Jindu1.Value = iv + 1
-            If COM_Ture() = False Then
+            If COM_Open_NG() = False Then
                 Dim dwioi As String
                 dwioi = PcomFS("7FDB000000000000000000DB7F")
                 If dwioi <> "" Then
