@@ -19,7 +19,6 @@ Public Class BForm1
     End Sub
 
     Sub Data_Reply(ByVal sender As Object, ByVal e As EventArgs)
-        Dim tmpsrt As String = ""
         ' Stopping the timer first keeps the timeout message from overwriting this result.
         Timer1.Enabled = False
         If strDataS = "CC" Then
@@ -81,9 +80,6 @@ Public Class BForm1
         End If
 
         Me.Left = (Hw - Me.Width) / 2
-        Dim B As Short
-        B = Button1.Top
-
         ' GroupBox2 is narrowed to 407 in this method, so Panel1, designed at x 436, is moved onto
         ' Panel2 to stay visible.
         Panel1.Left = Panel2.Left

@@ -8,10 +8,7 @@ Public Class MainForm
     Dim U_Tname As New TextBox
     Dim RTF_name As New RichTextBox
     Dim U_Pli As New PictureBox
-    Dim CS1 As Short = 1
-    Dim strDat As String
     Dim COM_Longs As Short = 1
-    Dim COM_CC_CS As Short = 0
     Private Sub ComSP1_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles ComSP1.DataReceived
 
         On Error GoTo break1
@@ -56,7 +53,7 @@ break1:
                 Else
                     LED_RGB_R_Type = "RGB"
                 End If
-                LED_8_Groups = Val(HexToDec(Mid(strDataS, 9, 2)))
+                LED_8_Groups = HexToDec(Mid(strDataS, 9, 2))
                 If LED_8_Groups > 8 Then LED_8_Groups = 8
                 ' Example: "000C" gives 0 * 256 + 12 = 12 digits. Anything above 12 is clamped,
                 ' just as groups are clamped to 8.
@@ -67,9 +64,9 @@ break1:
                 If LED_8_G <> LED_8_Groups Or LED_8_T <> LED_8_ZLong Then
                     ZS_ini(LED_8_Groups, "New")
                 End If
-                LED_8_Mode_New = Val(HexToDec(Mid(strDataS, 15, 2)))
-                Str2 = Val(HexToDec(Mid(strDataS, 17, 2)))
-                Sdd = Val(HexToDec(Mid(strDataS, 19, 2)))
+                LED_8_Mode_New = HexToDec(Mid(strDataS, 15, 2))
+                Str2 = HexToDec(Mid(strDataS, 17, 2))
+                Sdd = HexToDec(Mid(strDataS, 19, 2))
                 Str2 = Str2 & "." & Sdd
                 Dim Strss As String
                 Strss = GetINI("COMtext", "COM_Text7", "", LanguageFile) & LED_8_Groups & GetINI("MENU", "TOOLS0", "", LanguageFile) & " x " & LED_8_ZLong & GetINI("MENU", "TOOLS00", "", LanguageFile)
@@ -102,8 +99,8 @@ break1:
                 Str2 = "1"
                 If Str1 = "20" Then
                     Str1 = " "
-                ElseIf Val(HexToDec(Str1)) > 128 Then
-                    Str1 = Val(HexToDec(Str1)) - 128
+                ElseIf HexToDec(Str1) > 128 Then
+                    Str1 = HexToDec(Str1) - 128
                     If Val(Str1) = 32 Then
                         Str1 = " "
                     Else
@@ -250,7 +247,6 @@ break1:
     End Sub
 
     Public Sub Data_Reply(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim Ttext As String = ""
         Timer1.Enabled = False
         ' A 26-byte reply that starts with CC is dropped without a message, unless 26 bytes is the
         ' expected readback length.
@@ -293,7 +289,6 @@ break1:
     Function SAVE_JMDATA() As Short
         Dim Tmp1 As String
         Dim Txl As Short = 0
-        Dim txt1 As String
         Dim Str1 As String
         Dim SP As Panel
 
@@ -481,10 +476,6 @@ break1:
         ' An empty name becomes "0#". Empty text becomes LED_8_ZLong eights.
         If Str1 = "" Then Str1 = "0#"
 
-        Dim Ttext As String
-
-        Dim H1 As Short
-        Dim H2 As Short
         Dim H4 As Short
         Dim I3 As Short
         Dim I4 As Short
@@ -494,9 +485,6 @@ break1:
                 Str2 = Str2 & "8"
             Next
         End If
-
-        H1 = 0
-        H2 = 0
 
         Pli1.Name = "Pli1"
 
@@ -724,7 +712,6 @@ break1:
         Dim Ttext As String
         Ttext = BoxT.Text
         Dim ii As Short
-        Dim LNum As Short
 
         For ii = 1S To Ttext.Length
             If Mid(Ttext, ii, 1) <> "." Then
@@ -739,17 +726,15 @@ break1:
         ' colo holds 21 entries. YL_LED_NEW reads one colour per character, so the padded text
         ' must stay within 21 characters.
         Dim colo(20) As Color
-        Dim TxT2 As RichTextBox
         ' The colours are read from the box itself (Mono's Rtf drops them, so a copy made through
         ' Rtf has none), and its selection is put back afterwards.
-        TxT2 = BoxT
         Dim Caret As Integer = BoxT.SelectionStart
         Dim Selected As Integer = BoxT.SelectionLength
         For ii = 1S To Ttext.Length
-            If ii <= TxT2.TextLength Then
-                TxT2.SelectionStart = ii - 1S
-                TxT2.SelectionLength = 1
-                colo(ii - 1) = TxT2.SelectionColor
+            If ii <= BoxT.TextLength Then
+                BoxT.SelectionStart = ii - 1S
+                BoxT.SelectionLength = 1
+                colo(ii - 1) = BoxT.SelectionColor
             Else
                 colo(ii - 1) = Color.White
             End If
@@ -759,7 +744,7 @@ break1:
         Pli1.Image = YL_LED_NEW(Ttext, colo)
     End Sub
     Private Sub X1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles X1.Click, X3.Click, X4.Click, X2.Click, X5.Click, X6.Click, X7.Click, X8.Click
-        Dim XC1 As New ToolStripMenuItem
+        Dim XC1 As ToolStripMenuItem
         Dim LED1 As Short
         XC1 = CType(sender, ToolStripMenuItem)
 
@@ -936,8 +921,6 @@ break1:
     End Function
     Private Sub SendLEDTool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Top13.Click, ToolT2.Click
         On Error GoTo break1
-        Dim Com1 As String = ""
-        Dim Tmmp1 As String = ""
         Dim i2 As String
         StatusLabel1.Text = GetINI("COMtext", "COM_Text6", "", LanguageFile)
         Me.Enabled = False
@@ -951,8 +934,7 @@ break1:
             ' A send expects a single reply byte (CC or EE). A readback expects the full data
             ' length instead.
             COM_Longs = 1
-            Tmmp1 = Send_Data()
-            Hexsj = "DD000000000000" & Tmmp1
+            Hexsj = "DD000000000000" & Send_Data()
             ' The frame is 7F + command + JYda's result + 7F. JYda is computed over the command
             ' and payload only, without the 7F bytes.
             Hexsj = "7F" & Hexsj & JYda(Hexsj) & "7F"
@@ -1044,9 +1026,6 @@ break1:
     End Function
     Function Langua() As Short
         Dim SysFile As String = My.Application.Info.DirectoryPath & "\System.ini"
-        Dim LanPath As String = My.Application.Info.DirectoryPath & "\Language\"
-        Dim LPa As String, LPP As Boolean = False
-        Dim LText As String = ""
         Dim Num1 As Short = 0
         Dim Lang_n As String = ""
         LTOOLS1.Text = "English"
@@ -1139,7 +1118,6 @@ break1:
     Private Sub COLR1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles COLR1.Click, COLG1.Click, COLB1.Click, COLRG1.Click, COLRB1.Click, COLGB1.Click, COLRGB1.Click
         Dim CL1 As Color
         Dim ColorButton As ToolStripButton
-        Dim m As Short
         ColorButton = CType(sender, ToolStripButton)
 
         If RTF_name.Name = "LSRTF1" Then Exit Sub

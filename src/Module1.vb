@@ -156,7 +156,6 @@ Module Module1
         On Error GoTo ERR99
         '是否全局输入 输出
         PcomFS = "Com"
-        On Error GoTo ERR99
         '数值大小
         Dim SjInt() As Byte
         ReDim SjInt((Len(Hexsj1) \ 2) - 1)
@@ -209,16 +208,14 @@ COM_NG:
         MainForm.Jindu1.Maximum = My.Computer.Ports.SerialPortNames.Count  '最大的数量
         LED_COM_Ture_Ci = 0
         ' With no serial ports the loop does not run and the function returns "".
-        For iv As Integer = 0 To CShort(My.Computer.Ports.SerialPortNames.Count - 1) Step 1
+        For iv As Integer = 0 To My.Computer.Ports.SerialPortNames.Count - 1 Step 1
             strDataS = ""
             CoI = My.Computer.Ports.SerialPortNames.Item(iv)
             MainForm.ComSP1.PortName = CoI
             ' Value runs from 1 to Count, which stays within Maximum.
             MainForm.Jindu1.Value = iv + 1
             If COM_Open_NG() = False Then
-                Dim dwioi As String
-                dwioi = PcomFS("7FDB000000000000000000DB7F")
-                If dwioi <> "" Then
+                If PcomFS("7FDB000000000000000000DB7F") <> "" Then
                     ' Each port gets up to 16 waits of 10 ms (about 160 ms). DoEvents runs in each
                     ' wait so LED_COM_Ture_Ci can become nonzero while the port is open.
                     For ix = 0 To 15

@@ -1,6 +1,5 @@
 Imports System.IO.Ports
 Public Class SYSForm
-    Dim byout() As Byte
     Dim Hexsj, strData As String
     Dim mRecvByte() As Byte
     Dim COM_Longs As Int16 = 1
@@ -24,7 +23,6 @@ Public Class SYSForm
     End Sub
     Sub Data_Reply(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        Dim kz1 As String = ""
         Timer1.Enabled = False
         ' A 22-character reply is 11 bytes, the read-back length set in Button1_Click. Any other
         ' length is treated as a reply to a write. A 22-character reply whose first three bytes
@@ -33,12 +31,12 @@ Public Class SYSForm
             If Mid(strData, 1, 2) = Hex(Asc("L")) And Mid(strData, 3, 2) = Hex(Asc("C")) And Mid(strData, 5, 2) = Hex(Asc("Y")) Then
                 ' Byte 8 holds the group count, counting from 1. Bytes 9 and 10 hold the group
                 ' length, high byte first. Byte 11 holds the display mode index.
-                CB1.SelectedIndex = Val(HexToDec(Mid(strData, 15, 2))) - 1
-                CB2.SelectedIndex = Val(HexToDec(Mid(strData, 17, 2)) * 256 + HexToDec(Mid(strData, 19, 2))) - 1
-                CB3.SelectedIndex = Val(HexToDec(Mid(strData, 21, 2)))
+                CB1.SelectedIndex = HexToDec(Mid(strData, 15, 2)) - 1
+                CB2.SelectedIndex = HexToDec(Mid(strData, 17, 2)) * 256 + HexToDec(Mid(strData, 19, 2)) - 1
+                CB3.SelectedIndex = HexToDec(Mid(strData, 21, 2))
                 ' A value of 7 in byte 7 means RGB. Any other value is shown as R. This matches
                 ' the 00 and 07 written in Button2_Click.
-                If Val(HexToDec(Mid(strData, 13, 2))) = 7 Then
+                If HexToDec(Mid(strData, 13, 2)) = 7 Then
                     CB4.SelectedIndex = 1
                 Else
                     CB4.SelectedIndex = 0
